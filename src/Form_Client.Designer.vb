@@ -1,0 +1,131 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class Form_Client
+    Inherits System.Windows.Forms.Form
+
+    'Form remplace la méthode Dispose pour nettoyer la liste des composants.
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Requise par le Concepteur Windows Form
+    Private components As System.ComponentModel.IContainer
+
+    'REMARQUE : la procédure suivante est requise par le Concepteur Windows Form
+    'Elle peut être modifiée à l'aide du Concepteur Windows Form.  
+    'Ne la modifiez pas à l'aide de l'éditeur de code.
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.msgbox = New System.Windows.Forms.ListBox()
+        Me.cps_TexteClinet = New System.Windows.Forms.TextBox()
+        Me.IPserveur = New System.Windows.Forms.TextBox()
+        Me.PortNb = New System.Windows.Forms.TextBox()
+        Me.Button3 = New System.Windows.Forms.Button()
+        Me.Button6 = New System.Windows.Forms.Button()
+        Me.Button4 = New System.Windows.Forms.Button()
+        Me.JoinBtn = New System.Windows.Forms.Button()
+        Me.SuspendLayout()
+        '
+        'msgbox
+        '
+        Me.msgbox.FormattingEnabled = True
+        Me.msgbox.Location = New System.Drawing.Point(32, 150)
+        Me.msgbox.Name = "msgbox"
+        Me.msgbox.Size = New System.Drawing.Size(318, 537)
+        Me.msgbox.TabIndex = 19
+        '
+        'cps_TexteClinet
+        '
+        Me.cps_TexteClinet.Location = New System.Drawing.Point(356, 210)
+        Me.cps_TexteClinet.Name = "cps_TexteClinet"
+        Me.cps_TexteClinet.Size = New System.Drawing.Size(161, 20)
+        Me.cps_TexteClinet.TabIndex = 17
+        Me.cps_TexteClinet.Text = "ClientT"
+        '
+        'IPserveur
+        '
+        Me.IPserveur.Location = New System.Drawing.Point(356, 117)
+        Me.IPserveur.Name = "IPserveur"
+        Me.IPserveur.Size = New System.Drawing.Size(142, 20)
+        Me.IPserveur.TabIndex = 18
+        Me.IPserveur.Text = "192.168.0.1"
+        '
+        'PortNb
+        '
+        Me.PortNb.Location = New System.Drawing.Point(245, 73)
+        Me.PortNb.Name = "PortNb"
+        Me.PortNb.Size = New System.Drawing.Size(74, 20)
+        Me.PortNb.TabIndex = 16
+        Me.PortNb.Text = "777"
+        '
+        'Button3
+        '
+        Me.Button3.Location = New System.Drawing.Point(356, 71)
+        Me.Button3.Name = "Button3"
+        Me.Button3.Size = New System.Drawing.Size(161, 39)
+        Me.Button3.TabIndex = 10
+        Me.Button3.Text = "arreter client"
+        Me.Button3.UseVisualStyleBackColor = True
+        '
+        'Button6
+        '
+        Me.Button6.Location = New System.Drawing.Point(433, 165)
+        Me.Button6.Name = "Button6"
+        Me.Button6.Size = New System.Drawing.Size(71, 39)
+        Me.Button6.TabIndex = 9
+        Me.Button6.Text = "reception"
+        Me.Button6.UseVisualStyleBackColor = True
+        '
+        'Button4
+        '
+        Me.Button4.Location = New System.Drawing.Point(356, 165)
+        Me.Button4.Name = "Button4"
+        Me.Button4.Size = New System.Drawing.Size(71, 39)
+        Me.Button4.TabIndex = 8
+        Me.Button4.Text = "envoi"
+        Me.Button4.UseVisualStyleBackColor = True
+        '
+        'JoinBtn
+        '
+        Me.JoinBtn.Location = New System.Drawing.Point(356, 26)
+        Me.JoinBtn.Name = "JoinBtn"
+        Me.JoinBtn.Size = New System.Drawing.Size(161, 39)
+        Me.JoinBtn.TabIndex = 11
+        Me.JoinBtn.Text = "demarrer client"
+        Me.JoinBtn.UseVisualStyleBackColor = True
+        '
+        'Form_Client
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(550, 706)
+        Me.Controls.Add(Me.msgbox)
+        Me.Controls.Add(Me.cps_TexteClinet)
+        Me.Controls.Add(Me.IPserveur)
+        Me.Controls.Add(Me.PortNb)
+        Me.Controls.Add(Me.Button3)
+        Me.Controls.Add(Me.Button6)
+        Me.Controls.Add(Me.Button4)
+        Me.Controls.Add(Me.JoinBtn)
+        Me.Name = "Form_Client"
+        Me.Text = "Client"
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Friend WithEvents msgbox As System.Windows.Forms.ListBox
+    Friend WithEvents cps_TexteClinet As System.Windows.Forms.TextBox
+    Friend WithEvents IPserveur As System.Windows.Forms.TextBox
+    Friend WithEvents PortNb As System.Windows.Forms.TextBox
+
+    Friend WithEvents Button3 As Button
+    Friend WithEvents Button6 As Button
+    Friend WithEvents Button4 As Button
+    Friend WithEvents JoinBtn As Button
+End Class

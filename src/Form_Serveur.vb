@@ -1,0 +1,69 @@
+Imports System.Net.Sockets
+Imports System.Text
+Public Class Form_Serveur
+    Private ServerSocket As TcpListener 'permettant daccepter des demandes de connexion
+    Private ClientSocket As TcpClient
+    Private DataOut() As Byte 'comunication entre serveur et client
+
+    Private Sub CloseServeur_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        ServerSocket.Stop()
+        ServerSocket.Server.Close()
+    End Sub
+
+    Private Sub DemarreurServeur(sender As Object, e As EventArgs) Handles HostBtn.Click
+        ' The listener accepts connections on every local interface for this port.
+        ServerSocket = New TcpListener(CInt(PortNb.Text))
+        ServerSocket.Start()
+        msgbox.Items.Add("<système> : serveur démarré" & vbNewLine)
+        msgbox.Refresh()
+        ' Polling Pending every 200 ms keeps AcceptTcpClient from blocking the window.
+        Timer1.Interval = 200
+        Timer1.Start()
+    End Sub
+    ''' <summary>
+    ''' Needs a client already accepted by the timer.
+    ''' </summary>
+    Private Sub Serveur_Envoyer(sender As Object, e As EventArgs) Handles Button7.Click
+
+        Dim ServerStream As NetworkStream = ClientSocket.GetStream 'creer un flux cx entre serveur et client
+        DataOut = Encoding.Unicode.GetBytes(cps_TexteServeur.Text.Trim())
+        ServerStream.Write(DataOut, 0, DataOut.Length) 'envoi
+        ServerStream.Flush() ' vide buffer sortie
+    End Sub
+    Private Sub Serveur_Receptionner(sender As Object, e As EventArgs) Handles Button1.Click
+
+        If ClientSocket.Available > 0 Then 'verifie la presence de donnée dans le socket
+            Dim DataIn() As Byte 'variable reception 
+
+            Dim ServerStream As NetworkStream = ClientSocket.GetStream 'creation flux entre serveur et client
+            ReDim DataIn(ClientSocket.ReceiveBufferSize) 'grandeur du message
+
+            ' One Read returns whatever has arrived, so a single send can come in parts or merged
+            ' with the next.
+            ServerStream.Read(DataIn, 0, ClientSocket.ReceiveBufferSize) 'lecture du flux
+            Dim ChaineDattaRecu As String = Encoding.Unicode.GetString(DataIn) 'decodage en string
+
+            msgbox.Items.Add("<client> : " & ChaineDattaRecu & vbNewLine)
+            msgbox.Refresh()
+        End If
+    End Sub
+    Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
+
+        If ServerSocket.Pending() Then 'Pending => verifie la presence d'un client
+            ' A later connection replaces the stored client.
+            ClientSocket = ServerSocket.AcceptTcpClient() 'accepte la communication client
+            msgbox.Items.Add("<système> : serveur connexion client recu " & vbNewLine)
+            msgbox.Refresh()
+
+        End If
+
+    End Sub
+
+    ''' <summary>
+    ''' Each click opens an independent client window in the same process.
+    ''' </summary>
+    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+        Dim forme1 As New Form_Client
+        forme1.Show()
+    End Sub
+End Class
