@@ -6,6 +6,7 @@ Public Class Form_Serveur
     Private DataOut() As Byte 'comunication entre serveur et client
 
     Private Sub CloseServeur_Click(sender As Object, e As EventArgs) Handles Button2.Click
+        Timer1.Stop()
         ServerSocket.Stop()
         ServerSocket.Server.Close()
     End Sub
