@@ -36,6 +36,15 @@ Public Class FormsTests
         Return liste.Items.Cast(Of String).FirstOrDefault(Function(l) l.StartsWith(debut))
     End Function
 
+    ' Clique « reception » jusqu'à ce qu'une ligne commence par debut, et la rend.
+    Private Shared Function Recevoir(reception As Button, liste As ListBox, debut As String) As String
+        Assert.True(Attendre(Function()
+                                 reception.PerformClick()
+                                 Return Ligne(liste, debut) IsNot Nothing
+                             End Function))
+        Return Ligne(liste, debut)
+    End Function
+
     Private Shared Function ServeurDemarre() As Form_Serveur
         Dim serveur As New Form_Serveur
         serveur.Show()
@@ -113,19 +122,11 @@ Public Class FormsTests
 
         client.cps_TexteClinet.Text = " Bonjour é "
         client.Button4.PerformClick()
-        Assert.True(Attendre(Function()
-                                 serveur.Button1.PerformClick()
-                                 Return Ligne(serveur.msgbox, "<client> : ") IsNot Nothing
-                             End Function))
-        Assert.StartsWith("<client> : Bonjour é" & vbNullChar, Ligne(serveur.msgbox, "<client> : "))
+        Assert.StartsWith("<client> : Bonjour é" & vbNullChar, Recevoir(serveur.Button1, serveur.msgbox, "<client> : "))
 
         serveur.cps_TexteServeur.Text = "Salut"
         serveur.Button7.PerformClick()
-        Assert.True(Attendre(Function()
-                                 client.Button6.PerformClick()
-                                 Return Ligne(client.msgbox, "<serveur> : ") IsNot Nothing
-                             End Function))
-        Assert.StartsWith("<serveur> : Salut" & vbNullChar, Ligne(client.msgbox, "<serveur> : "))
+        Assert.StartsWith("<serveur> : Salut" & vbNullChar, Recevoir(client.Button6, client.msgbox, "<serveur> : "))
     End Sub
 
     <Fact>
@@ -153,10 +154,7 @@ Public Class FormsTests
         Dim serveur As Form_Serveur = ServeurDemarre()
         serveur.Button2.PerformClick()
         Dim fin As Date = Now.AddMilliseconds(600)
-        Do While Now < fin
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
+        Attendre(Function() Now > fin)
         Dim ex As SocketException = Assert.Throws(Of SocketException)(
             Sub() Call New TcpClient().Connect(IPAddress.Loopback, CInt(serveur.PortNb.Text)))
         Assert.Equal(SocketError.ConnectionRefused, ex.SocketErrorCode)
