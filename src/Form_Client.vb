@@ -7,13 +7,15 @@ Public Class Form_Client
     Private DataOut() As Byte
 
     Private Sub CloseClient_Click(sender As Object, e As EventArgs) Handles Button3.Click
-        ClientSocket.Close()
+        ClientSocket?.Close()
+        ClientSocket = Nothing
     End Sub
     ''' <summary>
     ''' Parsing and connecting sit inside the Try, so a malformed address or port is also reported
     ''' as server not found. Connect blocks the window until it ends.
     ''' </summary>
     Private Sub DemarrerClient(sender As Object, e As EventArgs) Handles JoinBtn.Click
+        ClientSocket?.Close()
         ClientSocket = New TcpClient() 'crer une instance client
         Try
             'tentation de cnx au serveur avec une connexion TCP
@@ -26,26 +28,34 @@ Public Class Form_Client
         End Try
     End Sub
     Private Sub Client_Envoyer(sender As Object, e As EventArgs) Handles Button4.Click
-        'Chaque envoie va se faire par un flux TCP NetworkStream
-        StreamClientVersServeur = ClientSocket.GetStream() 'creer un flux
+        Try
+            'Chaque envoie va se faire par un flux TCP NetworkStream
+            StreamClientVersServeur = ClientSocket.GetStream() 'creer un flux
 
-        ' UTF-16 text, two bytes per character: "ClientT" gives 14 bytes; the server decodes with
-        ' the same encoding.
-        DataOut = Encoding.Unicode.GetBytes(cps_TexteClinet.Text.Trim())
-        StreamClientVersServeur.Write(DataOut, 0, DataOut.Length) 'envoi des datas
-        StreamClientVersServeur.Flush() 'vide le buffer de sorti
+            ' UTF-16 text, two bytes per character: "ClientT" gives 14 bytes; the server decodes with
+            ' the same encoding.
+            DataOut = Encoding.Unicode.GetBytes(cps_TexteClinet.Text.Trim())
+            StreamClientVersServeur.Write(DataOut, 0, DataOut.Length) 'envoi des datas
+            StreamClientVersServeur.Flush() 'vide le buffer de sorti
+        Catch ex As Exception
+            msgbox.Items.Add("<système> : envoi impossible." & vbNewLine)
+            msgbox.Refresh()
+        End Try
     End Sub
     Private Sub Client_Receptionnner(sender As Object, e As EventArgs) Handles Button6.Click
         ' Reading only when bytes are waiting keeps Read from blocking the window.
-        If ClientSocket.Available > 0 Then 'verifie la presence de donnée dans le socket
+        If ClientSocket IsNot Nothing AndAlso ClientSocket.Connected AndAlso ClientSocket.Available > 0 Then 'verifie la presence de donnée dans le socket
             Dim DataIn() As Byte
             Dim Streamlectu As NetworkStream = ClientSocket.GetStream() 'creation flux
             ' The upper bound makes the array one byte longer than the count read below.
             ReDim DataIn(ClientSocket.ReceiveBufferSize) 'la longuer du message
-            Streamlectu.Read(DataIn, 0, ClientSocket.ReceiveBufferSize) 'lecture du flux
-            Dim chainedatatherecu As String = Encoding.Unicode.GetString(DataIn) 'decodage au string
+            Dim NbOctetsLus As Integer = Streamlectu.Read(DataIn, 0, ClientSocket.ReceiveBufferSize) 'lecture du flux
+            Dim chainedatatherecu As String = Encoding.Unicode.GetString(DataIn, 0, NbOctetsLus) 'decodage au string
             msgbox.Items.Add("<serveur> : " & chainedatatherecu & vbNewLine) 'ajout dans listbox
             msgbox.Refresh()
         End If
+    End Sub
+    Private Sub Form_Client_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ClientSocket?.Close() 'libere la connexion a la fermeture de la fenetre
     End Sub
 End Class

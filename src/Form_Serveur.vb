@@ -7,14 +7,24 @@ Public Class Form_Serveur
 
     Private Sub CloseServeur_Click(sender As Object, e As EventArgs) Handles Button2.Click
         Timer1.Stop()
-        ServerSocket.Stop()
-        ServerSocket.Server.Close()
+        ServerSocket?.Stop()
+        ServerSocket?.Server.Close()
+        ClientSocket?.Close()
+        ClientSocket = Nothing
     End Sub
 
     Private Sub DemarreurServeur(sender As Object, e As EventArgs) Handles HostBtn.Click
-        ' The listener accepts connections on every local interface for this port.
-        ServerSocket = New TcpListener(CInt(PortNb.Text))
-        ServerSocket.Start()
+        Timer1.Stop()
+        ServerSocket?.Stop() 'un second clic remplace l'ecoute precedente
+        Try
+            ' The listener accepts connections on every local interface for this port.
+            ServerSocket = New TcpListener(CInt(PortNb.Text))
+            ServerSocket.Start()
+        Catch ex As Exception
+            msgbox.Items.Add("<système> : port indisponible." & vbNewLine)
+            msgbox.Refresh()
+            Return
+        End Try
         msgbox.Items.Add("<système> : serveur démarré" & vbNewLine)
         msgbox.Refresh()
         ' Polling Pending every 200 ms keeps AcceptTcpClient from blocking the window.
@@ -26,14 +36,19 @@ Public Class Form_Serveur
     ''' </summary>
     Private Sub Serveur_Envoyer(sender As Object, e As EventArgs) Handles Button7.Click
 
-        Dim ServerStream As NetworkStream = ClientSocket.GetStream 'creer un flux cx entre serveur et client
-        DataOut = Encoding.Unicode.GetBytes(cps_TexteServeur.Text.Trim())
-        ServerStream.Write(DataOut, 0, DataOut.Length) 'envoi
-        ServerStream.Flush() ' vide buffer sortie
+        Try
+            Dim ServerStream As NetworkStream = ClientSocket.GetStream 'creer un flux cx entre serveur et client
+            DataOut = Encoding.Unicode.GetBytes(cps_TexteServeur.Text.Trim())
+            ServerStream.Write(DataOut, 0, DataOut.Length) 'envoi
+            ServerStream.Flush() ' vide buffer sortie
+        Catch ex As Exception
+            msgbox.Items.Add("<système> : envoi impossible." & vbNewLine)
+            msgbox.Refresh()
+        End Try
     End Sub
     Private Sub Serveur_Receptionner(sender As Object, e As EventArgs) Handles Button1.Click
 
-        If ClientSocket.Available > 0 Then 'verifie la presence de donnée dans le socket
+        If ClientSocket IsNot Nothing AndAlso ClientSocket.Available > 0 Then 'verifie la presence de donnée dans le socket
             Dim DataIn() As Byte 'variable reception 
 
             Dim ServerStream As NetworkStream = ClientSocket.GetStream 'creation flux entre serveur et client
@@ -41,8 +56,8 @@ Public Class Form_Serveur
 
             ' One Read returns whatever has arrived, so a single send can come in parts or merged
             ' with the next.
-            ServerStream.Read(DataIn, 0, ClientSocket.ReceiveBufferSize) 'lecture du flux
-            Dim ChaineDattaRecu As String = Encoding.Unicode.GetString(DataIn) 'decodage en string
+            Dim NbOctetsLus As Integer = ServerStream.Read(DataIn, 0, ClientSocket.ReceiveBufferSize) 'lecture du flux
+            Dim ChaineDattaRecu As String = Encoding.Unicode.GetString(DataIn, 0, NbOctetsLus) 'decodage en string
 
             msgbox.Items.Add("<client> : " & ChaineDattaRecu & vbNewLine)
             msgbox.Refresh()
@@ -51,7 +66,8 @@ Public Class Form_Serveur
     Private Sub Timer1_Tick(sender As Object, e As EventArgs) Handles Timer1.Tick
 
         If ServerSocket.Pending() Then 'Pending => verifie la presence d'un client
-            ' A later connection replaces the stored client.
+            ' A later connection closes and replaces the stored client.
+            ClientSocket?.Close()
             ClientSocket = ServerSocket.AcceptTcpClient() 'accepte la communication client
             msgbox.Items.Add("<système> : serveur connexion client recu " & vbNewLine)
             msgbox.Refresh()

@@ -88,6 +88,10 @@ Public Class FormsTests
             tcp.Connect(IPAddress.Loopback, CInt(serveur.PortNb.Text))
             Assert.True(Attendre(Function() Ligne(serveur.msgbox, "<système> : serveur connexion client recu") IsNot Nothing))
         End Using
+
+        serveur.PortNb.Text = "pas un port"
+        serveur.HostBtn.PerformClick()
+        Assert.NotNull(Ligne(serveur.msgbox, "<système> : port indisponible."))
     End Sub
 
     <Fact>
@@ -122,11 +126,39 @@ Public Class FormsTests
 
         client.cps_TexteClinet.Text = " Bonjour é "
         client.Button4.PerformClick()
-        Assert.StartsWith("<client> : Bonjour é" & vbNullChar, Recevoir(serveur.Button1, serveur.msgbox, "<client> : "))
+        Assert.Equal("<client> : Bonjour é" & vbNewLine, Recevoir(serveur.Button1, serveur.msgbox, "<client> : "))
 
         serveur.cps_TexteServeur.Text = "Salut"
         serveur.Button7.PerformClick()
-        Assert.StartsWith("<serveur> : Salut" & vbNullChar, Recevoir(client.Button6, client.msgbox, "<serveur> : "))
+        Assert.Equal("<serveur> : Salut" & vbNewLine, Recevoir(client.Button6, client.msgbox, "<serveur> : "))
+
+        ' le client parti, l'envoi du serveur échoue sans planter
+        client.Button3.PerformClick()
+        Assert.Equal("<système> : envoi impossible." & vbNewLine, Recevoir(serveur.Button7, serveur.msgbox, "<système> : envoi impossible."))
+    End Sub
+
+    <Fact>
+    Public Sub EnvoiEtReception_SansConnexion_DisentEnvoiImpossible()
+        Dim serveur As New Form_Serveur
+        serveur.Show()
+        serveur.Button7.PerformClick()
+        serveur.Button1.PerformClick()
+        Assert.Equal({"<système> : envoi impossible." & vbNewLine}, serveur.msgbox.Items.Cast(Of String))
+
+        ' avant toute connexion, après un échec, après arreter client
+        Dim client As New Form_Client
+        client.Show()
+        client.Button4.PerformClick()
+        client.Button6.PerformClick()
+        client.IPserveur.Text = "127.0.0.1"
+        client.PortNb.Text = PortLibre().ToString()
+        client.JoinBtn.PerformClick()
+        client.Button4.PerformClick()
+        client.Button6.PerformClick()
+        client.Button3.PerformClick()
+        client.Button4.PerformClick()
+        client.Button6.PerformClick()
+        Assert.Equal(3, client.msgbox.Items.Cast(Of String).Count(Function(l) l = "<système> : envoi impossible." & vbNewLine))
     End Sub
 
     <Fact>
