@@ -36,10 +36,10 @@ Public Class FormsTests
         Return liste.Items.Cast(Of String).FirstOrDefault(Function(l) l.StartsWith(debut))
     End Function
 
-    ' Clique « reception » jusqu'à ce qu'une ligne commence par debut, et la rend.
-    Private Shared Function Recevoir(reception As Button, liste As ListBox, debut As String) As String
+    ' Clique le bouton jusqu'à ce qu'une ligne de la liste commence par debut, et la rend.
+    Private Shared Function Recevoir(bouton As Button, liste As ListBox, debut As String) As String
         Assert.True(Attendre(Function()
-                                 reception.PerformClick()
+                                 bouton.PerformClick()
                                  Return Ligne(liste, debut) IsNot Nothing
                              End Function))
         Return Ligne(liste, debut)
