@@ -23,7 +23,7 @@ Partial Class Form_Client
     <System.Diagnostics.DebuggerStepThrough()> _
     Private Sub InitializeComponent()
         Me.msgbox = New System.Windows.Forms.ListBox()
-        Me.cps_TexteClinet = New System.Windows.Forms.TextBox()
+        Me.cps_TexteClient = New System.Windows.Forms.TextBox()
         Me.IPserveur = New System.Windows.Forms.TextBox()
         Me.PortNb = New System.Windows.Forms.TextBox()
         Me.Button3 = New System.Windows.Forms.Button()
@@ -40,13 +40,13 @@ Partial Class Form_Client
         Me.msgbox.Size = New System.Drawing.Size(318, 537)
         Me.msgbox.TabIndex = 19
         '
-        'cps_TexteClinet
+        'cps_TexteClient
         '
-        Me.cps_TexteClinet.Location = New System.Drawing.Point(356, 210)
-        Me.cps_TexteClinet.Name = "cps_TexteClinet"
-        Me.cps_TexteClinet.Size = New System.Drawing.Size(161, 20)
-        Me.cps_TexteClinet.TabIndex = 17
-        Me.cps_TexteClinet.Text = "ClientT"
+        Me.cps_TexteClient.Location = New System.Drawing.Point(356, 210)
+        Me.cps_TexteClient.Name = "cps_TexteClient"
+        Me.cps_TexteClient.Size = New System.Drawing.Size(161, 20)
+        Me.cps_TexteClient.TabIndex = 17
+        Me.cps_TexteClient.Text = "ClientT"
         '
         'IPserveur
         '
@@ -106,7 +106,7 @@ Partial Class Form_Client
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(550, 706)
         Me.Controls.Add(Me.msgbox)
-        Me.Controls.Add(Me.cps_TexteClinet)
+        Me.Controls.Add(Me.cps_TexteClient)
         Me.Controls.Add(Me.IPserveur)
         Me.Controls.Add(Me.PortNb)
         Me.Controls.Add(Me.Button3)
@@ -120,7 +120,7 @@ Partial Class Form_Client
 
     End Sub
     Friend WithEvents msgbox As System.Windows.Forms.ListBox
-    Friend WithEvents cps_TexteClinet As System.Windows.Forms.TextBox
+    Friend WithEvents cps_TexteClient As System.Windows.Forms.TextBox
     Friend WithEvents IPserveur As System.Windows.Forms.TextBox
     Friend WithEvents PortNb As System.Windows.Forms.TextBox
 

@@ -34,7 +34,7 @@ Public Class Form_Client
 
             ' UTF-16 text, two bytes per character: "ClientT" gives 14 bytes; the server decodes with
             ' the same encoding.
-            DataOut = Encoding.Unicode.GetBytes(cps_TexteClinet.Text.Trim())
+            DataOut = Encoding.Unicode.GetBytes(cps_TexteClient.Text.Trim())
             StreamClientVersServeur.Write(DataOut, 0, DataOut.Length) 'envoi des datas
             StreamClientVersServeur.Flush() 'vide le buffer de sorti
         Catch ex As Exception
@@ -42,7 +42,7 @@ Public Class Form_Client
             msgbox.Refresh()
         End Try
     End Sub
-    Private Sub Client_Receptionnner(sender As Object, e As EventArgs) Handles Button6.Click
+    Private Sub Client_Receptionner(sender As Object, e As EventArgs) Handles Button6.Click
         ' Reading only when bytes are waiting keeps Read from blocking the window.
         If ClientSocket IsNot Nothing AndAlso ClientSocket.Connected AndAlso ClientSocket.Available > 0 Then 'verifie la presence de donnée dans le socket
             Dim DataIn() As Byte
@@ -50,8 +50,8 @@ Public Class Form_Client
             ' The upper bound makes the array one byte longer than the count read below.
             ReDim DataIn(ClientSocket.ReceiveBufferSize) 'la longuer du message
             Dim NbOctetsLus As Integer = Streamlectu.Read(DataIn, 0, ClientSocket.ReceiveBufferSize) 'lecture du flux
-            Dim chainedatatherecu As String = Encoding.Unicode.GetString(DataIn, 0, NbOctetsLus) 'decodage au string
-            msgbox.Items.Add("<serveur> : " & chainedatatherecu & vbNewLine) 'ajout dans listbox
+            Dim ChaineRecue As String = Encoding.Unicode.GetString(DataIn, 0, NbOctetsLus) 'decodage au string
+            msgbox.Items.Add("<serveur> : " & ChaineRecue & vbNewLine) 'ajout dans listbox
             msgbox.Refresh()
         End If
     End Sub

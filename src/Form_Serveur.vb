@@ -13,7 +13,7 @@ Public Class Form_Serveur
         ClientSocket = Nothing
     End Sub
 
-    Private Sub DemarreurServeur(sender As Object, e As EventArgs) Handles HostBtn.Click
+    Private Sub DemarrerServeur(sender As Object, e As EventArgs) Handles HostBtn.Click
         Timer1.Stop()
         ServerSocket?.Stop() 'un second clic remplace l'ecoute precedente
         Try
@@ -57,9 +57,9 @@ Public Class Form_Serveur
             ' One Read returns whatever has arrived, so a single send can come in parts or merged
             ' with the next.
             Dim NbOctetsLus As Integer = ServerStream.Read(DataIn, 0, ClientSocket.ReceiveBufferSize) 'lecture du flux
-            Dim ChaineDattaRecu As String = Encoding.Unicode.GetString(DataIn, 0, NbOctetsLus) 'decodage en string
+            Dim ChaineRecue As String = Encoding.Unicode.GetString(DataIn, 0, NbOctetsLus) 'decodage en string
 
-            msgbox.Items.Add("<client> : " & ChaineDattaRecu & vbNewLine)
+            msgbox.Items.Add("<client> : " & ChaineRecue & vbNewLine)
             msgbox.Refresh()
         End If
     End Sub

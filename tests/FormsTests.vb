@@ -124,7 +124,7 @@ Public Class FormsTests
         Dim client As Form_Client = ClientOuvert(serveur)
         Assert.True(Attendre(Function() Ligne(serveur.msgbox, "<système> : serveur connexion client recu") IsNot Nothing))
 
-        client.cps_TexteClinet.Text = " Bonjour é "
+        client.cps_TexteClient.Text = " Bonjour é "
         client.Button4.PerformClick()
         Assert.Equal("<client> : Bonjour é" & vbNewLine, Recevoir(serveur.Button1, serveur.msgbox, "<client> : "))
 
