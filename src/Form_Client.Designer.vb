@@ -26,9 +26,9 @@ Partial Class Form_Client
         Me.cps_TexteClient = New System.Windows.Forms.TextBox()
         Me.IPserveur = New System.Windows.Forms.TextBox()
         Me.PortNb = New System.Windows.Forms.TextBox()
-        Me.Button3 = New System.Windows.Forms.Button()
-        Me.Button6 = New System.Windows.Forms.Button()
-        Me.Button4 = New System.Windows.Forms.Button()
+        Me.ArreterBtn = New System.Windows.Forms.Button()
+        Me.ReceptionBtn = New System.Windows.Forms.Button()
+        Me.EnvoiBtn = New System.Windows.Forms.Button()
         Me.JoinBtn = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
@@ -64,32 +64,32 @@ Partial Class Form_Client
         Me.PortNb.TabIndex = 16
         Me.PortNb.Text = "777"
         '
-        'Button3
+        'ArreterBtn
         '
-        Me.Button3.Location = New System.Drawing.Point(356, 71)
-        Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(161, 39)
-        Me.Button3.TabIndex = 10
-        Me.Button3.Text = "arreter client"
-        Me.Button3.UseVisualStyleBackColor = True
+        Me.ArreterBtn.Location = New System.Drawing.Point(356, 71)
+        Me.ArreterBtn.Name = "ArreterBtn"
+        Me.ArreterBtn.Size = New System.Drawing.Size(161, 39)
+        Me.ArreterBtn.TabIndex = 10
+        Me.ArreterBtn.Text = "arreter client"
+        Me.ArreterBtn.UseVisualStyleBackColor = True
         '
-        'Button6
+        'ReceptionBtn
         '
-        Me.Button6.Location = New System.Drawing.Point(433, 165)
-        Me.Button6.Name = "Button6"
-        Me.Button6.Size = New System.Drawing.Size(71, 39)
-        Me.Button6.TabIndex = 9
-        Me.Button6.Text = "reception"
-        Me.Button6.UseVisualStyleBackColor = True
+        Me.ReceptionBtn.Location = New System.Drawing.Point(433, 165)
+        Me.ReceptionBtn.Name = "ReceptionBtn"
+        Me.ReceptionBtn.Size = New System.Drawing.Size(71, 39)
+        Me.ReceptionBtn.TabIndex = 9
+        Me.ReceptionBtn.Text = "reception"
+        Me.ReceptionBtn.UseVisualStyleBackColor = True
         '
-        'Button4
+        'EnvoiBtn
         '
-        Me.Button4.Location = New System.Drawing.Point(356, 165)
-        Me.Button4.Name = "Button4"
-        Me.Button4.Size = New System.Drawing.Size(71, 39)
-        Me.Button4.TabIndex = 8
-        Me.Button4.Text = "envoi"
-        Me.Button4.UseVisualStyleBackColor = True
+        Me.EnvoiBtn.Location = New System.Drawing.Point(356, 165)
+        Me.EnvoiBtn.Name = "EnvoiBtn"
+        Me.EnvoiBtn.Size = New System.Drawing.Size(71, 39)
+        Me.EnvoiBtn.TabIndex = 8
+        Me.EnvoiBtn.Text = "envoi"
+        Me.EnvoiBtn.UseVisualStyleBackColor = True
         '
         'JoinBtn
         '
@@ -109,9 +109,9 @@ Partial Class Form_Client
         Me.Controls.Add(Me.cps_TexteClient)
         Me.Controls.Add(Me.IPserveur)
         Me.Controls.Add(Me.PortNb)
-        Me.Controls.Add(Me.Button3)
-        Me.Controls.Add(Me.Button6)
-        Me.Controls.Add(Me.Button4)
+        Me.Controls.Add(Me.ArreterBtn)
+        Me.Controls.Add(Me.ReceptionBtn)
+        Me.Controls.Add(Me.EnvoiBtn)
         Me.Controls.Add(Me.JoinBtn)
         Me.Name = "Form_Client"
         Me.Text = "Client"
@@ -124,8 +124,8 @@ Partial Class Form_Client
     Friend WithEvents IPserveur As System.Windows.Forms.TextBox
     Friend WithEvents PortNb As System.Windows.Forms.TextBox
 
-    Friend WithEvents Button3 As Button
-    Friend WithEvents Button6 As Button
-    Friend WithEvents Button4 As Button
+    Friend WithEvents ArreterBtn As Button
+    Friend WithEvents ReceptionBtn As Button
+    Friend WithEvents EnvoiBtn As Button
     Friend WithEvents JoinBtn As Button
 End Class

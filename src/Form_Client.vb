@@ -6,7 +6,7 @@ Public Class Form_Client
     Private StreamClientVersServeur As NetworkStream
     Private DataOut() As Byte
 
-    Private Sub CloseClient_Click(sender As Object, e As EventArgs) Handles Button3.Click
+    Private Sub CloseClient_Click(sender As Object, e As EventArgs) Handles ArreterBtn.Click
         ClientSocket?.Close()
         ClientSocket = Nothing
     End Sub
@@ -27,7 +27,7 @@ Public Class Form_Client
             msgbox.Refresh()
         End Try
     End Sub
-    Private Sub Client_Envoyer(sender As Object, e As EventArgs) Handles Button4.Click
+    Private Sub Client_Envoyer(sender As Object, e As EventArgs) Handles EnvoiBtn.Click
         Try
             'Chaque envoie va se faire par un flux TCP NetworkStream
             StreamClientVersServeur = ClientSocket.GetStream() 'creer un flux
@@ -42,7 +42,7 @@ Public Class Form_Client
             msgbox.Refresh()
         End Try
     End Sub
-    Private Sub Client_Receptionner(sender As Object, e As EventArgs) Handles Button6.Click
+    Private Sub Client_Receptionner(sender As Object, e As EventArgs) Handles ReceptionBtn.Click
         ' Reading only when bytes are waiting keeps Read from blocking the window.
         If ClientSocket IsNot Nothing AndAlso ClientSocket.Connected AndAlso ClientSocket.Available > 0 Then 'verifie la presence de donnée dans le socket
             Dim DataIn() As Byte

@@ -28,12 +28,12 @@ Partial Class Form_Serveur
         Me.PortNb = New System.Windows.Forms.TextBox()
         Me.msgbox = New System.Windows.Forms.ListBox()
         Me.Timer1 = New System.Windows.Forms.Timer(Me.components)
-        Me.Button1 = New System.Windows.Forms.Button()
-        Me.Button2 = New System.Windows.Forms.Button()
-        Me.Button5 = New System.Windows.Forms.Button()
-        Me.Button7 = New System.Windows.Forms.Button()
+        Me.ReceptionBtn = New System.Windows.Forms.Button()
+        Me.ArreterBtn = New System.Windows.Forms.Button()
+        Me.CanalReceptionBtn = New System.Windows.Forms.Button()
+        Me.EnvoiBtn = New System.Windows.Forms.Button()
         Me.cps_TexteServeur = New System.Windows.Forms.TextBox()
-        Me.Button3 = New System.Windows.Forms.Button()
+        Me.OuvrirClientBtn = New System.Windows.Forms.Button()
         Me.SuspendLayout()
         '
         'HostBtn
@@ -72,41 +72,41 @@ Partial Class Form_Serveur
         'Timer1
         '
         '
-        'Button1
+        'ReceptionBtn
         '
-        Me.Button1.Location = New System.Drawing.Point(44, 164)
-        Me.Button1.Name = "Button1"
-        Me.Button1.Size = New System.Drawing.Size(89, 39)
-        Me.Button1.TabIndex = 0
-        Me.Button1.Text = "reception"
-        Me.Button1.UseVisualStyleBackColor = True
+        Me.ReceptionBtn.Location = New System.Drawing.Point(44, 164)
+        Me.ReceptionBtn.Name = "ReceptionBtn"
+        Me.ReceptionBtn.Size = New System.Drawing.Size(89, 39)
+        Me.ReceptionBtn.TabIndex = 0
+        Me.ReceptionBtn.Text = "reception"
+        Me.ReceptionBtn.UseVisualStyleBackColor = True
         '
-        'Button2
+        'ArreterBtn
         '
-        Me.Button2.Location = New System.Drawing.Point(44, 72)
-        Me.Button2.Name = "Button2"
-        Me.Button2.Size = New System.Drawing.Size(189, 39)
-        Me.Button2.TabIndex = 5
-        Me.Button2.Text = "arreter serveur"
-        Me.Button2.UseVisualStyleBackColor = True
+        Me.ArreterBtn.Location = New System.Drawing.Point(44, 72)
+        Me.ArreterBtn.Name = "ArreterBtn"
+        Me.ArreterBtn.Size = New System.Drawing.Size(189, 39)
+        Me.ArreterBtn.TabIndex = 5
+        Me.ArreterBtn.Text = "arreter serveur"
+        Me.ArreterBtn.UseVisualStyleBackColor = True
         '
-        'Button5
+        'CanalReceptionBtn
         '
-        Me.Button5.Location = New System.Drawing.Point(44, 209)
-        Me.Button5.Name = "Button5"
-        Me.Button5.Size = New System.Drawing.Size(189, 39)
-        Me.Button5.TabIndex = 0
-        Me.Button5.Text = "ouvrir canal reception"
-        Me.Button5.UseVisualStyleBackColor = True
+        Me.CanalReceptionBtn.Location = New System.Drawing.Point(44, 209)
+        Me.CanalReceptionBtn.Name = "CanalReceptionBtn"
+        Me.CanalReceptionBtn.Size = New System.Drawing.Size(189, 39)
+        Me.CanalReceptionBtn.TabIndex = 0
+        Me.CanalReceptionBtn.Text = "ouvrir canal reception"
+        Me.CanalReceptionBtn.UseVisualStyleBackColor = True
         '
-        'Button7
+        'EnvoiBtn
         '
-        Me.Button7.Location = New System.Drawing.Point(144, 164)
-        Me.Button7.Name = "Button7"
-        Me.Button7.Size = New System.Drawing.Size(89, 39)
-        Me.Button7.TabIndex = 6
-        Me.Button7.Text = "envoi"
-        Me.Button7.UseVisualStyleBackColor = True
+        Me.EnvoiBtn.Location = New System.Drawing.Point(144, 164)
+        Me.EnvoiBtn.Name = "EnvoiBtn"
+        Me.EnvoiBtn.Size = New System.Drawing.Size(89, 39)
+        Me.EnvoiBtn.TabIndex = 6
+        Me.EnvoiBtn.Text = "envoi"
+        Me.EnvoiBtn.UseVisualStyleBackColor = True
         '
         'cps_TexteServeur
         '
@@ -116,14 +116,14 @@ Partial Class Form_Serveur
         Me.cps_TexteServeur.TabIndex = 7
         Me.cps_TexteServeur.Text = "ServeurT"
         '
-        'Button3
+        'OuvrirClientBtn
         '
-        Me.Button3.Location = New System.Drawing.Point(44, 368)
-        Me.Button3.Name = "Button3"
-        Me.Button3.Size = New System.Drawing.Size(189, 39)
-        Me.Button3.TabIndex = 0
-        Me.Button3.Text = "Ouvrir client"
-        Me.Button3.UseVisualStyleBackColor = True
+        Me.OuvrirClientBtn.Location = New System.Drawing.Point(44, 368)
+        Me.OuvrirClientBtn.Name = "OuvrirClientBtn"
+        Me.OuvrirClientBtn.Size = New System.Drawing.Size(189, 39)
+        Me.OuvrirClientBtn.TabIndex = 0
+        Me.OuvrirClientBtn.Text = "Ouvrir client"
+        Me.OuvrirClientBtn.UseVisualStyleBackColor = True
         '
         'Form_Serveur
         '
@@ -131,14 +131,14 @@ Partial Class Form_Serveur
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.ClientSize = New System.Drawing.Size(621, 555)
         Me.Controls.Add(Me.cps_TexteServeur)
-        Me.Controls.Add(Me.Button7)
-        Me.Controls.Add(Me.Button2)
+        Me.Controls.Add(Me.EnvoiBtn)
+        Me.Controls.Add(Me.ArreterBtn)
         Me.Controls.Add(Me.msgbox)
         Me.Controls.Add(Me.PortNb)
         Me.Controls.Add(Me.IPclient)
-        Me.Controls.Add(Me.Button5)
-        Me.Controls.Add(Me.Button3)
-        Me.Controls.Add(Me.Button1)
+        Me.Controls.Add(Me.CanalReceptionBtn)
+        Me.Controls.Add(Me.OuvrirClientBtn)
+        Me.Controls.Add(Me.ReceptionBtn)
         Me.Controls.Add(Me.HostBtn)
         Me.Name = "Form_Serveur"
         Me.Text = "Serveur"
@@ -151,10 +151,10 @@ Partial Class Form_Serveur
     Friend WithEvents PortNb As System.Windows.Forms.TextBox
     Friend WithEvents msgbox As System.Windows.Forms.ListBox
     Friend WithEvents Timer1 As System.Windows.Forms.Timer
-    Friend WithEvents Button1 As System.Windows.Forms.Button
-    Friend WithEvents Button2 As System.Windows.Forms.Button
-    Friend WithEvents Button5 As Button
-    Friend WithEvents Button7 As Button
+    Friend WithEvents ReceptionBtn As System.Windows.Forms.Button
+    Friend WithEvents ArreterBtn As System.Windows.Forms.Button
+    Friend WithEvents CanalReceptionBtn As Button
+    Friend WithEvents EnvoiBtn As Button
     Friend WithEvents cps_TexteServeur As TextBox
-    Friend WithEvents Button3 As Button
+    Friend WithEvents OuvrirClientBtn As Button
 End Class

@@ -5,7 +5,7 @@ Public Class Form_Serveur
     Private ClientSocket As TcpClient
     Private DataOut() As Byte 'comunication entre serveur et client
 
-    Private Sub CloseServeur_Click(sender As Object, e As EventArgs) Handles Button2.Click
+    Private Sub CloseServeur_Click(sender As Object, e As EventArgs) Handles ArreterBtn.Click
         Timer1.Stop()
         ServerSocket?.Stop()
         ServerSocket?.Server.Close()
@@ -34,7 +34,7 @@ Public Class Form_Serveur
     ''' <summary>
     ''' Needs a client already accepted by the timer.
     ''' </summary>
-    Private Sub Serveur_Envoyer(sender As Object, e As EventArgs) Handles Button7.Click
+    Private Sub Serveur_Envoyer(sender As Object, e As EventArgs) Handles EnvoiBtn.Click
 
         Try
             Dim ServerStream As NetworkStream = ClientSocket.GetStream 'creer un flux cx entre serveur et client
@@ -46,7 +46,7 @@ Public Class Form_Serveur
             msgbox.Refresh()
         End Try
     End Sub
-    Private Sub Serveur_Receptionner(sender As Object, e As EventArgs) Handles Button1.Click
+    Private Sub Serveur_Receptionner(sender As Object, e As EventArgs) Handles ReceptionBtn.Click
 
         If ClientSocket IsNot Nothing AndAlso ClientSocket.Available > 0 Then 'verifie la presence de donnée dans le socket
             Dim DataIn() As Byte 'variable reception 
@@ -79,7 +79,7 @@ Public Class Form_Serveur
     ''' <summary>
     ''' Each click opens an independent client window in the same process.
     ''' </summary>
-    Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
+    Private Sub OuvrirClientBtn_Click(sender As Object, e As EventArgs) Handles OuvrirClientBtn.Click
         Dim forme1 As New Form_Client
         forme1.Show()
     End Sub

@@ -54,7 +54,7 @@ Public Class FormsTests
     End Function
 
     Private Shared Function ClientOuvert(serveur As Form_Serveur) As Form_Client
-        serveur.Button3.PerformClick()
+        serveur.OuvrirClientBtn.PerformClick()
         Dim client As Form_Client = Application.OpenForms.OfType(Of Form_Client).Last()
         client.IPserveur.Text = "127.0.0.1"
         client.PortNb.Text = serveur.PortNb.Text
@@ -98,7 +98,7 @@ Public Class FormsTests
     Public Sub OuvrirClient_OuvreUneFenetreClient()
         Dim serveur As New Form_Serveur
         serveur.Show()
-        serveur.Button3.PerformClick()
+        serveur.OuvrirClientBtn.PerformClick()
         Assert.Single(Application.OpenForms.OfType(Of Form_Client)())
     End Sub
 
@@ -125,39 +125,39 @@ Public Class FormsTests
         Assert.True(Attendre(Function() Ligne(serveur.msgbox, "<système> : serveur connexion client recu") IsNot Nothing))
 
         client.cps_TexteClient.Text = " Bonjour é "
-        client.Button4.PerformClick()
-        Assert.Equal("<client> : Bonjour é" & vbNewLine, Recevoir(serveur.Button1, serveur.msgbox, "<client> : "))
+        client.EnvoiBtn.PerformClick()
+        Assert.Equal("<client> : Bonjour é" & vbNewLine, Recevoir(serveur.ReceptionBtn, serveur.msgbox, "<client> : "))
 
         serveur.cps_TexteServeur.Text = "Salut"
-        serveur.Button7.PerformClick()
-        Assert.Equal("<serveur> : Salut" & vbNewLine, Recevoir(client.Button6, client.msgbox, "<serveur> : "))
+        serveur.EnvoiBtn.PerformClick()
+        Assert.Equal("<serveur> : Salut" & vbNewLine, Recevoir(client.ReceptionBtn, client.msgbox, "<serveur> : "))
 
         ' le client parti, l'envoi du serveur échoue sans planter
-        client.Button3.PerformClick()
-        Assert.Equal("<système> : envoi impossible." & vbNewLine, Recevoir(serveur.Button7, serveur.msgbox, "<système> : envoi impossible."))
+        client.ArreterBtn.PerformClick()
+        Assert.Equal("<système> : envoi impossible." & vbNewLine, Recevoir(serveur.EnvoiBtn, serveur.msgbox, "<système> : envoi impossible."))
     End Sub
 
     <Fact>
     Public Sub EnvoiEtReception_SansConnexion_DisentEnvoiImpossible()
         Dim serveur As New Form_Serveur
         serveur.Show()
-        serveur.Button7.PerformClick()
-        serveur.Button1.PerformClick()
+        serveur.EnvoiBtn.PerformClick()
+        serveur.ReceptionBtn.PerformClick()
         Assert.Equal({"<système> : envoi impossible." & vbNewLine}, serveur.msgbox.Items.Cast(Of String))
 
         ' avant toute connexion, après un échec, après arreter client
         Dim client As New Form_Client
         client.Show()
-        client.Button4.PerformClick()
-        client.Button6.PerformClick()
+        client.EnvoiBtn.PerformClick()
+        client.ReceptionBtn.PerformClick()
         client.IPserveur.Text = "127.0.0.1"
         client.PortNb.Text = PortLibre().ToString()
         client.JoinBtn.PerformClick()
-        client.Button4.PerformClick()
-        client.Button6.PerformClick()
-        client.Button3.PerformClick()
-        client.Button4.PerformClick()
-        client.Button6.PerformClick()
+        client.EnvoiBtn.PerformClick()
+        client.ReceptionBtn.PerformClick()
+        client.ArreterBtn.PerformClick()
+        client.EnvoiBtn.PerformClick()
+        client.ReceptionBtn.PerformClick()
         Assert.Equal(3, client.msgbox.Items.Cast(Of String).Count(Function(l) l = "<système> : envoi impossible." & vbNewLine))
     End Sub
 
@@ -172,7 +172,7 @@ Public Class FormsTests
             client.PortNb.Text = CType(ecoute.LocalEndpoint, IPEndPoint).Port.ToString()
             client.JoinBtn.PerformClick()
             Using cote As TcpClient = ecoute.AcceptTcpClient()
-                client.Button3.PerformClick()
+                client.ArreterBtn.PerformClick()
                 cote.ReceiveTimeout = 5000
                 Assert.Equal(0, cote.GetStream().Read(New Byte(9) {}, 0, 10))
             End Using
@@ -184,7 +184,7 @@ Public Class FormsTests
     <Fact>
     Public Sub ArreterServeur_ArreteLeTimerEtFermeLePort()
         Dim serveur As Form_Serveur = ServeurDemarre()
-        serveur.Button2.PerformClick()
+        serveur.ArreterBtn.PerformClick()
         Dim fin As Date = Now.AddMilliseconds(600)
         Attendre(Function() Now > fin)
         Dim ex As SocketException = Assert.Throws(Of SocketException)(
